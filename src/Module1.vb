@@ -9,7 +9,7 @@ Module Module1
   Public Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As IntPtr, ByVal wMsg As IntPtr,
       ByVal wParam As IntPtr, ByVal lParam As String) As IntPtr
 
-  Public Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String,
+  Public Declare Function FindWindow Lib "user32" Alias "FindWindowA" (<Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpClassName As String,
     ByVal lpWindowName As String) As IntPtr
 
   Declare Function RegisterWindowMessage Lib "user32" Alias "RegisterWindowMessageA" (ByVal lpString As String) As IntPtr

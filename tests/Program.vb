@@ -1,0 +1,73 @@
+Imports System.Collections.Concurrent
+Imports System.Threading
+
+' Runs CheckCall as it runs alone, through My.Application's start, on one STA thread: each
+' Start is one run of the program, until its window closes.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Friend Module Program
+    Private ReadOnly starts As New BlockingCollection(Of Boolean)
+    Private ReadOnly stopped As New ManualResetEventSlim(True)
+    Private thread As Thread
+    Private failure As Exception
+
+    ' Starts the program, with the default settings unless fresh is False, and returns its window
+    ' once it has loaded.
+    Function Start(Optional fresh As Boolean = True) As CheckCall.frmMain
+        If thread Is Nothing Then
+            thread = New Thread(AddressOf RunStarts)
+            thread.IsBackground = True
+            thread.SetApartmentState(ApartmentState.STA)
+            thread.Start()
+        End If
+        stopped.Reset()
+        starts.Add(fresh)
+        Dim form As CheckCall.frmMain = Nothing
+        WaitFor(Function()
+                    form = Application.OpenForms.OfType(Of CheckCall.frmMain)().FirstOrDefault()
+                    Return form IsNot Nothing AndAlso form.IsHandleCreated
+                End Function)
+        ' Timer1 is started at the end of frmMain_Load.
+        WaitFor(Function() OnUi(form, Function() form.Visible AndAlso form.Timer1.Enabled))
+        Return form
+    End Function
+
+    Private Sub RunStarts()
+        For Each fresh In starts.GetConsumingEnumerable()
+            Try
+                ' On this thread, as in the program, so that the settings are saved at its shutdown.
+                If fresh Then CheckCall.My.MySettings.Default.Reset()
+                CheckCall.My.MyApplication.Main(New String() {})
+            Catch e As Exception
+                failure = e
+            End Try
+            stopped.Set()
+        Next
+    End Sub
+
+    ' Closes the window and waits until the program has shut down.
+    Sub Close(form As Form)
+        If Not stopped.IsSet Then OnUi(form, Function() As Object
+                                                  form.Close()
+                                                  Return Nothing
+                                              End Function)
+        Assert.True(stopped.Wait(10000), "the program did not shut down")
+        If failure IsNot Nothing Then
+            Dim e = failure
+            failure = Nothing
+            Throw New Exception("the program failed", e)
+        End If
+    End Sub
+
+    Function OnUi(Of T)(control As Control, read As Func(Of T)) As T
+        Return CType(control.Invoke(read), T)
+    End Function
+
+    Sub WaitFor(condition As Func(Of Boolean), Optional milliseconds As Integer = 10000)
+        Dim until = DateTime.Now.AddMilliseconds(milliseconds)
+        Do Until condition()
+            Assert.True(DateTime.Now < until, "timed out")
+            Thread.Sleep(50)
+        Loop
+    End Sub
+End Module
