@@ -32,6 +32,15 @@ Friend Module Program
         Return form
     End Function
 
+    ' Starts CheckCall beside a running Logger32 stand-in, and waits until it has the stand-in's
+    ' text box.
+    Function Connect(logger32 As Logger32StandIn) As CheckCall.frmMain
+        Dim form = Start()
+        logger32.WaitForLine("sent Logger32 1: code 3")
+        WaitFor(Function() CheckCall.Module1.Logger32TextBoxhWnd = logger32.TextBoxHandle)
+        Return form
+    End Function
+
     Private Sub RunStarts()
         For Each fresh In starts.GetConsumingEnumerable()
             Try
@@ -47,16 +56,21 @@ Friend Module Program
 
     ' Closes the window and waits until the program has shut down.
     Sub Close(form As Form)
-        If Not stopped.IsSet Then OnUi(form, Function() As Object
-                                                  form.Close()
-                                                  Return Nothing
-                                              End Function)
+        If Not stopped.IsSet Then Act(form, Sub() form.Close())
         Assert.True(stopped.Wait(10000), "the program did not shut down")
         If failure IsNot Nothing Then
             Dim e = failure
             failure = Nothing
             Throw New Exception("the program failed", e)
         End If
+    End Sub
+
+    Sub Click(button As Button)
+        Act(button, Sub() button.PerformClick())
+    End Sub
+
+    Sub Act(control As Control, action As Action)
+        control.Invoke(action)
     End Sub
 
     Function OnUi(Of T)(control As Control, read As Func(Of T)) As T

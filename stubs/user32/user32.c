@@ -155,3 +155,24 @@ intptr_t SendMessageA(intptr_t hwnd, intptr_t msg, intptr_t wparam, const char *
         return flushed(set_text(hwnd, lparam));
     return flushed(post(hwnd, msg, wparam, (intptr_t)lparam));
 }
+
+intptr_t SetForegroundWindow(intptr_t hwnd)
+{
+    Window root, parent, *children, frame = (Window)hwnd;
+    unsigned int count;
+    if (!open_display() || !hwnd) {
+        pthread_mutex_unlock(&lock);
+        return 0;
+    }
+    /* Raise the top-level frame that holds the window, and give the window the focus. */
+    while (XQueryTree(display, frame, &root, &parent, &children, &count)) {
+        if (children)
+            XFree(children);
+        if (parent == root || !parent)
+            break;
+        frame = parent;
+    }
+    XRaiseWindow(display, frame);
+    XSetInputFocus(display, (Window)hwnd, RevertToParent, CurrentTime);
+    return flushed(1);
+}
