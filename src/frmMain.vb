@@ -287,6 +287,8 @@ Public Class frmMain
                 Label4.Text = tempString
                 TextBox4.Text = Label4.Text
                 TextBox4.TextAlign = HorizontalAlignment.Left
+                frmSub.TextBox1.Text = tempString
+                frmSub.Show()
 
                 sizeAdjust()
             Else
@@ -343,6 +345,7 @@ Public Class frmMain
             TextBox4.TextAlign = HorizontalAlignment.Center
             TextBox3.Text = ""
             Label8.Text = "CheckCall"
+            frmSub.Hide()
             Label4.Text = FileTitle
             TextBox4.Text = Label4.Text
             TextBox4.Text = TextBox4.Text.Trim()

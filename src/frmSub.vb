@@ -63,6 +63,7 @@ Public Class frmSub
     End Sub
 
     Private Sub frmSub_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-
+        ' Mono gives a TextBox its own edit menu, which is shown instead of ContextMenuStrip1.
+        TextBox1.ContextMenu = Nothing
     End Sub
 End Class

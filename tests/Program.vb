@@ -73,6 +73,27 @@ Friend Module Program
         control.Invoke(action)
     End Sub
 
+    ' Moves and presses the mouse for real (xdotool), at points given in control's coordinates:
+    ' "move x y", "down n", "up n", "click n".
+    Sub Mouse(control As Control, ParamArray steps As String())
+        Dim arguments As New List(Of String)
+        For Each [step] In steps
+            Dim words = [step].Split(" "c)
+            If words(0) = "move" Then
+                Dim p = OnUi(control, Function() control.PointToScreen(New Drawing.Point(CInt(words(1)), CInt(words(2)))))
+                arguments.Add("mousemove " & p.X & " " & p.Y)
+            ElseIf words(0) = "click" Then
+                arguments.Add([step])
+            Else
+                arguments.Add("mouse" & [step])
+            End If
+            arguments.Add("sleep 0.2")
+        Next
+        Using xdotool = Process.Start("xdotool", String.Join(" ", arguments))
+            xdotool.WaitForExit()
+        End Using
+    End Sub
+
     Function OnUi(Of T)(control As Control, read As Func(Of T)) As T
         Return CType(control.Invoke(read), T)
     End Function

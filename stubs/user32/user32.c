@@ -1,6 +1,6 @@
 /* Stand-in for the Windows DLL user32.dll, which can't be had here: the few members that
-   CheckCall and the Logger32 stand-in declare, done over X11 so that Mono's Windows Forms
-   receive them. Mono loads it as libuser32.so for Lib "user32".
+   CheckCall, its AppActivate stand-in and the Logger32 stand-in declare, done over X11 so that
+   Mono's Windows Forms receive them. Mono loads it as libuser32.so for Lib "user32".
    - A window's title is WM_NAME on its X frame; the Form's handle is the frame's first child.
    - A registered message is an X atom, moved into 0xC000 and up.
    - A posted message is a ClientMessage of type _SWF_PostMessageAtom, which Mono hands to the
@@ -41,7 +41,9 @@ static Display *open_display(void)
     return display;
 }
 
-static Window find(Window parent, const char *title)
+/* The handle of the top-level window with that title: a child of the root, or, under a window
+   manager that reparents, a child of its frame. Deeper windows are controls, not searched. */
+static Window find(Window parent, const char *title, int depth)
 {
     Window root, up, *children, found = 0;
     unsigned int count, i;
@@ -59,6 +61,8 @@ static Window find(Window parent, const char *title)
                 }
             }
             XFree(name);
+        } else if (depth < 2) {
+            found = find(children[i], title, depth + 1);
         }
     }
     if (children)
@@ -71,7 +75,7 @@ intptr_t FindWindowA(const char *class_name, const char *title)
     Window w = 0;
     (void)class_name;
     if (open_display() && title)
-        w = find(DefaultRootWindow(display), title);
+        w = find(DefaultRootWindow(display), title, 1);
     pthread_mutex_unlock(&lock);
     return (intptr_t)w;
 }

@@ -1,0 +1,77 @@
+Imports CheckCall
+Imports System.IO
+
+Public Class TransferTests
+    ' Looks up K1ABC ("John 2023-01-01" and "Second entry") beside the stand-in.
+    Private Shared Function LookUp(logger32 As Logger32StandIn) As frmMain
+        Dim list = Path.Combine(Path.GetTempPath(), "CheckCallList.txt")
+        File.WriteAllLines(list, {"K1ABC,John,2023-01-01", "K1ABC Second entry"})
+        Dim form = Program.Connect(logger32)
+        Module1.FileName = list
+        logger32.Send("call K1ABC")
+        WaitFor(Function() OnUi(form, Function() form.Label8.Text) = "K1ABC")
+        Return form
+    End Function
+
+    ' Selects the first word of a text box by dragging over it with the mouse.
+    Private Shared Sub DragOverJohn(box As TextBox)
+        Dim size = OnUi(box, Function() TextRenderer.MeasureText("John", box.Font, Drawing.Size.Empty, TextFormatFlags.NoPadding))
+        Mouse(box, "move 1 5", "down 1", "move " & size.Width & " 5", "up 1")
+    End Sub
+
+    <Fact>
+    Sub ClickOnSelectedTextSendsItToTheChosenUserField()
+        Using logger32 As New Logger32StandIn()
+            Dim form = LookUp(logger32)
+            Try
+                Act(form, Sub()
+                              form.ToolStripMenuItem1.PerformClick()
+                              form.User2ToolStripMenuItem.PerformClick()
+                          End Sub)
+                Assert.False(OnUi(form, Function() form.User1ToolStripMenuItem.Checked))
+                DragOverJohn(form.TextBox4)
+                Assert.Equal("text <USER_2: 4>John", logger32.WaitForLine("text "))
+                Assert.Equal(0, OnUi(form, Function() form.TextBox4.SelectionLength))
+            Finally
+                Program.Close(form)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Sub FoundEntriesGoToFrmSubAndItsMenuSendsTheSelection()
+        Using logger32 As New Logger32StandIn()
+            Dim form = LookUp(logger32)
+            Try
+                Dim subForm = OnUi(form, Function() CheckCall.My.MyProject.Forms.frmSub)
+                Assert.True(OnUi(form, Function() subForm.Visible))
+                Assert.Equal("John 2023-01-01" & vbNewLine & "Second entry" & vbNewLine, OnUi(form, Function() subForm.TextBox1.Text))
+                For Each item In {subForm.TransferToNAMEFieldToolStripMenuItem, subForm.TransferToCOMMENTFieldToolStripMenuItem,
+                                  subForm.TransferToNOTESFieldToolStripMenuItem, subForm.TransferToTENTENFieldToolStripMenuItem}
+                    DragOverJohn(subForm.TextBox1)
+                    Mouse(subForm.TextBox1, "click 3")
+                    Dim bounds = OnUi(form, Function() item.Bounds)
+                    Mouse(subForm.ContextMenuStrip1, "move " & bounds.X + 10 & " " & bounds.Y + 5, "click 1")
+                    Assert.Equal("text <" & item.Text.Split(" "c)(2) & ": 4>John", logger32.WaitForLine("text "))
+                Next
+            Finally
+                Program.Close(form)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Sub FrmSubMovesWithItsTitleLabel()
+        Using logger32 As New Logger32StandIn()
+            Dim form = LookUp(logger32)
+            Try
+                Dim subForm = OnUi(form, Function() CheckCall.My.MyProject.Forms.frmSub)
+                Dim before = OnUi(form, Function() subForm.Location)
+                Mouse(subForm.Label2, "move 10 10", "down 1", "move 40 30", "up 1")
+                Assert.Equal(New Drawing.Point(before.X + 30, before.Y + 20), OnUi(form, Function() subForm.Location))
+            Finally
+                Program.Close(form)
+            End Try
+        End Using
+    End Sub
+End Class
