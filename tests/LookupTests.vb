@@ -1,23 +1,7 @@
 Imports CheckCall
-Imports System.IO
 
 Public Class LookupTests
-    Private Shared ReadOnly List As String = Path.Combine(Path.GetTempPath(), "CheckCallList.txt")
     Private Shared ReadOnly Entries As String = "John 2023-01-01" & vbNewLine & "Second entry" & vbNewLine
-
-    Sub New()
-        File.WriteAllLines(List, {"K1ABC,John,2023-01-01", "W1AW=Hiram Maxim", "K1ABC Second entry", "K1ABCD,Other", "VE3ABC/VE3,Ten"})
-    End Sub
-
-    ' Connects CheckCall to the stand-in with the list as the lookup file, and looks up call.
-    Private Shared Function LookUp(logger32 As Logger32StandIn, [call] As String) As frmMain
-        Dim form = Program.Connect(logger32)
-        Module1.FileName = List
-        Module1.FileTitle = "CheckCallList.txt"
-        logger32.Send("call " & [call])
-        WaitFor(Function() OnUi(form, Function() form.Label8.Text) = [call])
-        Return form
-    End Function
 
     <Fact>
     Sub CallTagWithOneOrTwoDigitLength()
@@ -53,9 +37,8 @@ Public Class LookupTests
 
     <Fact>
     Sub WideEntriesAreCutTo450()
-        File.AppendAllText(List, "W1AW,Hiram Percy Maxim, founder of the American Radio Relay League in 1914, Hartford Connecticut" & vbNewLine)
         Using logger32 As New Logger32StandIn()
-            Dim form = LookUp(logger32, "W1AW")
+            Dim form = LookUp(logger32, "W1AW", "W1AW,Hiram Percy Maxim, founder of the American Radio Relay League in 1914, Hartford Connecticut")
             Try
                 Assert.Equal(450, OnUi(form, Function() form.Width))
                 Assert.Equal(450, OnUi(form, Function() form.Label8.Width))
@@ -72,7 +55,7 @@ Public Class LookupTests
             Try
                 Assert.Equal("not found", OnUi(form, Function() form.TextBox4.Text))
                 Assert.Equal("not found", OnUi(form, Function() form.Label4.Text))
-                Module1.FileName = List & ".gone"
+                Module1.FileName &= ".gone"
                 logger32.Send("call K1ABC")
                 WaitFor(Function() OnUi(form, Function() form.TextBox4.Text) = "File not found")
             Finally

@@ -11,7 +11,7 @@ Friend Module Program
     Private thread As Thread
     Private failure As Exception
 
-    ' Starts the program, with the default settings unless fresh is False, and returns its window
+    ' Starts the program, with the settings' defaults unless fresh is False, and returns its window
     ' once it has loaded.
     Function Start(Optional fresh As Boolean = True) As CheckCall.frmMain
         If thread Is Nothing Then
@@ -41,11 +41,27 @@ Friend Module Program
         Return form
     End Function
 
+    ' Connects CheckCall to the stand-in with a small list (and more lines) as the lookup file, and
+    ' looks up call.
+    Function LookUp(logger32 As Logger32StandIn, [call] As String, ParamArray more As String()) As CheckCall.frmMain
+        Dim form = Connect(logger32)
+        CheckCall.Module1.FileTitle = "CheckCallList.txt"
+        CheckCall.Module1.FileName = IO.Path.Combine(IO.Path.GetTempPath(), CheckCall.Module1.FileTitle)
+        IO.File.WriteAllLines(CheckCall.Module1.FileName, {"K1ABC,John,2023-01-01", "W1AW=Hiram Maxim", "K1ABC Second entry", "K1ABCD,Other", "VE3ABC/VE3,Ten"}.Concat(more))
+        logger32.Send("call " & [call])
+        WaitFor(Function() OnUi(form, Function() form.Label8.Text) = [call])
+        Return form
+    End Function
+
     Private Sub RunStarts()
         For Each fresh In starts.GetConsumingEnumerable()
             Try
                 ' On this thread, as in the program, so that the settings are saved at its shutdown.
-                If fresh Then CheckCall.My.MySettings.Default.Reset()
+                If fresh Then
+                    For Each setting As Configuration.SettingsProperty In CheckCall.My.MySettings.Default.Properties
+                        CheckCall.My.MySettings.Default(setting.Name) = ComponentModel.TypeDescriptor.GetConverter(setting.PropertyType).ConvertFromInvariantString(CStr(setting.DefaultValue))
+                    Next
+                End If
                 CheckCall.My.MyApplication.Main(New String() {})
             Catch e As Exception
                 failure = e
@@ -53,6 +69,10 @@ Friend Module Program
             stopped.Set()
         Next
     End Sub
+
+    Function Running() As Boolean
+        Return Not stopped.IsSet
+    End Function
 
     ' Closes the window and waits until the program has shut down.
     Sub Close(form As Form)
@@ -73,19 +93,17 @@ Friend Module Program
         control.Invoke(action)
     End Sub
 
-    ' Moves and presses the mouse for real (xdotool), at points given in control's coordinates:
-    ' "move x y", "down n", "up n", "click n".
-    Sub Mouse(control As Control, ParamArray steps As String())
+    ' Moves the mouse and presses buttons and keys for real, with xdotool's commands ("click 3",
+    ' "mousedown 1", "type text", "key ctrl+a"); "move x y" is a point in control's coordinates.
+    Sub Xdotool(control As Control, ParamArray steps As String())
         Dim arguments As New List(Of String)
         For Each [step] In steps
             Dim words = [step].Split(" "c)
             If words(0) = "move" Then
                 Dim p = OnUi(control, Function() control.PointToScreen(New Drawing.Point(CInt(words(1)), CInt(words(2)))))
                 arguments.Add("mousemove " & p.X & " " & p.Y)
-            ElseIf words(0) = "click" Then
-                arguments.Add([step])
             Else
-                arguments.Add("mouse" & [step])
+                arguments.Add([step])
             End If
             arguments.Add("sleep 0.2")
         Next
@@ -93,6 +111,13 @@ Friend Module Program
             xdotool.WaitForExit()
         End Using
     End Sub
+
+    ' Starts the program again, with the settings that it saved when it shut down.
+    Function Restart(form As Form) As CheckCall.frmMain
+        Close(form)
+        CheckCall.My.MySettings.Default.Reload()
+        Return Start(False)
+    End Function
 
     Function OnUi(Of T)(control As Control, read As Func(Of T)) As T
         Return CType(control.Invoke(read), T)

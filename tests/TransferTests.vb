@@ -1,28 +1,16 @@
 Imports CheckCall
-Imports System.IO
 
 Public Class TransferTests
-    ' Looks up K1ABC ("John 2023-01-01" and "Second entry") beside the stand-in.
-    Private Shared Function LookUp(logger32 As Logger32StandIn) As frmMain
-        Dim list = Path.Combine(Path.GetTempPath(), "CheckCallList.txt")
-        File.WriteAllLines(list, {"K1ABC,John,2023-01-01", "K1ABC Second entry"})
-        Dim form = Program.Connect(logger32)
-        Module1.FileName = list
-        logger32.Send("call K1ABC")
-        WaitFor(Function() OnUi(form, Function() form.Label8.Text) = "K1ABC")
-        Return form
-    End Function
-
     ' Selects the first word of a text box by dragging over it with the mouse.
     Private Shared Sub DragOverJohn(box As TextBox)
         Dim size = OnUi(box, Function() TextRenderer.MeasureText("John", box.Font, Drawing.Size.Empty, TextFormatFlags.NoPadding))
-        Mouse(box, "move 1 5", "down 1", "move " & size.Width & " 5", "up 1")
+        Xdotool(box, "move 1 5", "mousedown 1", "move " & size.Width & " 5", "mouseup 1")
     End Sub
 
     <Fact>
     Sub ClickOnSelectedTextSendsItToTheChosenUserField()
         Using logger32 As New Logger32StandIn()
-            Dim form = LookUp(logger32)
+            Dim form = LookUp(logger32, "K1ABC")
             Try
                 Act(form, Sub()
                               form.ToolStripMenuItem1.PerformClick()
@@ -41,7 +29,7 @@ Public Class TransferTests
     <Fact>
     Sub FoundEntriesGoToFrmSubAndItsMenuSendsTheSelection()
         Using logger32 As New Logger32StandIn()
-            Dim form = LookUp(logger32)
+            Dim form = LookUp(logger32, "K1ABC")
             Try
                 Dim subForm = OnUi(form, Function() CheckCall.My.MyProject.Forms.frmSub)
                 Assert.True(OnUi(form, Function() subForm.Visible))
@@ -49,9 +37,9 @@ Public Class TransferTests
                 For Each item In {subForm.TransferToNAMEFieldToolStripMenuItem, subForm.TransferToCOMMENTFieldToolStripMenuItem,
                                   subForm.TransferToNOTESFieldToolStripMenuItem, subForm.TransferToTENTENFieldToolStripMenuItem}
                     DragOverJohn(subForm.TextBox1)
-                    Mouse(subForm.TextBox1, "click 3")
+                    Xdotool(subForm.TextBox1, "click 3")
                     Dim bounds = OnUi(form, Function() item.Bounds)
-                    Mouse(subForm.ContextMenuStrip1, "move " & bounds.X + 10 & " " & bounds.Y + 5, "click 1")
+                    Xdotool(subForm.ContextMenuStrip1, "move " & bounds.X + 10 & " " & bounds.Y + 5, "click 1")
                     Assert.Equal("text <" & item.Text.Split(" "c)(2) & ": 4>John", logger32.WaitForLine("text "))
                 Next
             Finally
@@ -63,11 +51,11 @@ Public Class TransferTests
     <Fact>
     Sub FrmSubMovesWithItsTitleLabel()
         Using logger32 As New Logger32StandIn()
-            Dim form = LookUp(logger32)
+            Dim form = LookUp(logger32, "K1ABC")
             Try
                 Dim subForm = OnUi(form, Function() CheckCall.My.MyProject.Forms.frmSub)
                 Dim before = OnUi(form, Function() subForm.Location)
-                Mouse(subForm.Label2, "move 10 10", "down 1", "move 40 30", "up 1")
+                Xdotool(subForm.Label2, "move 10 10", "mousedown 1", "move 40 30", "mouseup 1")
                 Assert.Equal(New Drawing.Point(before.X + 30, before.Y + 20), OnUi(form, Function() subForm.Location))
             Finally
                 Program.Close(form)
