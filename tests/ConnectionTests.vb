@@ -77,14 +77,19 @@ Public Class ConnectionTests
     End Sub
 
     <Fact>
-    Sub SendPutsTextInLogger32sTextBox()
+    Sub SendPutsTextInLogger32sTextBoxUnlessEmpty()
         Using logger32 As New Logger32StandIn()
             Dim form = Program.Connect(logger32)
             Try
-                Click(form.Command1)
                 Act(form, Sub() form.sndText.Text = "QSL via bureau")
                 Click(form.Command1)
                 Assert.Equal("text QSL via bureau", logger32.WaitForLine("text "))
+                Act(form, Sub() form.sndText.Text = "")
+                Click(form.Command1)
+                Threading.Thread.Sleep(1000)
+                Act(form, Sub() form.sndText.Text = "73")
+                Click(form.Command1)
+                Assert.Equal("text 73", logger32.WaitForLine("text "))
             Finally
                 Program.Close(form)
             End Try
