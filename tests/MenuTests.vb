@@ -3,9 +3,10 @@ Imports System.Drawing
 Imports System.IO
 
 Public Class MenuTests
-    ' Right-clicks Label8 and clicks item in the menu that opens.
+    ' Right-clicks Label8 (clicked first, so that the window is active and keeps the menu open) and
+    ' clicks item in the menu that opens.
     Private Shared Sub Choose(form As frmMain, item As ToolStripItem)
-        Xdotool(form.Label8, "move 20 5", "click 3")
+        Xdotool(form.Label8, "move 20 5", "click 1", "click 3")
         WaitFor(Function() OnUi(form, Function() form.ContextMenuStrip1.Visible))
         Dim bounds = OnUi(form, Function() item.Bounds)
         Xdotool(form.ContextMenuStrip1, "move " & bounds.X + 20 & " " & bounds.Y + bounds.Height \ 2, "click 1")

@@ -63,6 +63,10 @@ Friend Module Program
                     Next
                 End If
                 CheckCall.My.MyApplication.Main(New String() {})
+                ' The windows still open, such as frmSub, would end with the program's process.
+                For Each form In Application.OpenForms.Cast(Of Form)().ToList()
+                    form.Dispose()
+                Next
             Catch e As Exception
                 failure = e
             End Try

@@ -1,10 +1,11 @@
 Imports CheckCall
 
 Public Class TransferTests
-    ' Selects the first word of a text box by dragging over it with the mouse.
+    ' Selects the first word of a text box by dragging over it with the mouse, after a click that
+    ' makes its window active.
     Private Shared Sub DragOverJohn(box As TextBox)
         Dim size = OnUi(box, Function() TextRenderer.MeasureText("John", box.Font, Drawing.Size.Empty, TextFormatFlags.NoPadding))
-        Xdotool(box, "move 1 5", "mousedown 1", "move " & size.Width & " 5", "mouseup 1")
+        Xdotool(box, "move 1 5", "click 1", "sleep 1", "mousedown 1", "move " & size.Width & " 5", "mouseup 1")
     End Sub
 
     <Fact>
@@ -17,6 +18,9 @@ Public Class TransferTests
                               form.User2ToolStripMenuItem.PerformClick()
                           End Sub)
                 Assert.False(OnUi(form, Function() form.User1ToolStripMenuItem.Checked))
+                ' frmSub, shown with the entries, is dragged off the main window first.
+                Dim subForm = OnUi(form, Function() CheckCall.My.MyProject.Forms.frmSub)
+                Xdotool(subForm.Label2, "move 10 10", "mousedown 1", "move 10 -290", "mouseup 1")
                 DragOverJohn(form.TextBox4)
                 Assert.Equal("text <USER_2: 4>John", logger32.WaitForLine("text "))
                 Assert.Equal(0, OnUi(form, Function() form.TextBox4.SelectionLength))
