@@ -41,6 +41,15 @@ static Display *open_display(void)
     return display;
 }
 
+/* Opens the display for a call on window hwnd, holding the lock, or tells that it can't. */
+static int open_for(intptr_t hwnd)
+{
+    if (open_display() && hwnd)
+        return 1;
+    pthread_mutex_unlock(&lock);
+    return 0;
+}
+
 /* The handle of the top-level window with that title: a child of the root, or, under a window
    manager that reparents, a child of its frame. Deeper windows are controls, not searched. */
 static Window find(Window parent, const char *title, int depth)
@@ -116,10 +125,8 @@ static intptr_t flushed(int sent)
 
 intptr_t PostMessageA(intptr_t hwnd, intptr_t msg, intptr_t wparam, intptr_t lparam)
 {
-    if (!open_display() || !hwnd) {
-        pthread_mutex_unlock(&lock);
+    if (!open_for(hwnd))
         return 0;
-    }
     return flushed(post(hwnd, msg, wparam, lparam));
 }
 
@@ -151,10 +158,8 @@ static int set_text(intptr_t hwnd, const char *text)
 
 intptr_t SendMessageA(intptr_t hwnd, intptr_t msg, intptr_t wparam, const char *lparam)
 {
-    if (!open_display() || !hwnd) {
-        pthread_mutex_unlock(&lock);
+    if (!open_for(hwnd))
         return 0;
-    }
     if (msg == WM_SETTEXT)
         return flushed(set_text(hwnd, lparam));
     return flushed(post(hwnd, msg, wparam, (intptr_t)lparam));
@@ -164,10 +169,8 @@ intptr_t SetForegroundWindow(intptr_t hwnd)
 {
     Window root, parent, *children, frame = (Window)hwnd;
     unsigned int count;
-    if (!open_display() || !hwnd) {
-        pthread_mutex_unlock(&lock);
+    if (!open_for(hwnd))
         return 0;
-    }
     /* Raise the top-level frame that holds the window, and give the window the focus. */
     while (XQueryTree(display, frame, &root, &parent, &children, &count)) {
         if (children)
