@@ -9,11 +9,7 @@ Friend Class Logger32StandIn
     Public ReadOnly TextBoxHandle As IntPtr
 
     Sub New(Optional arguments As String = "")
-        Dim info As New ProcessStartInfo("mono", """" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Logger32.exe") & """ " & arguments)
-        info.UseShellExecute = False
-        info.RedirectStandardInput = True
-        info.RedirectStandardOutput = True
-        process = Process.Start(info)
+        process = StartStandIn("Logger32.exe", arguments)
         AddHandler process.OutputDataReceived, Sub(sender, e) If e.Data IsNot Nothing Then lines.Add(e.Data)
         process.BeginOutputReadLine()
         TextBoxHandle = New IntPtr(CLng(WaitForLine("text box ").Substring(9)))

@@ -22,9 +22,11 @@ Public Class MenuTests
         Return found
     End Function
 
-    Private Shared Sub ClickButton(dialog As Form, text As String)
+    ' Clicks the dialog's button and waits until the dialog has closed.
+    Private Shared Sub ClickButton(form As frmMain, dialog As Form, text As String)
         Dim button = OnUi(dialog, Function() dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = text AndAlso b.Visible))
         Xdotool(button, "move 10 10", "click 1")
+        WaitFor(Function() Not OnUi(form, Function() dialog.Visible))
     End Sub
 
     ' Answers an open or save dialog with a file name.
@@ -32,8 +34,7 @@ Public Class MenuTests
         Dim fileDialog = Dialog(form)
         Dim box = OnUi(fileDialog, Function() fileDialog.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) c.Top).First())
         Act(fileDialog, Sub() box.Text = fileName)
-        ClickButton(fileDialog, button)
-        WaitFor(Function() Not OnUi(form, Function() fileDialog.Visible))
+        ClickButton(form, fileDialog, button)
     End Sub
 
     ' Answers the font dialog with a size.
@@ -41,8 +42,7 @@ Public Class MenuTests
         Dim fontDialog = Dialog(form)
         Dim box = OnUi(fontDialog, Function() fontDialog.Controls.OfType(Of TextBox)().OrderBy(Function(b) b.Left).Last())
         Xdotool(box, "move 5 5", "click 1", "key ctrl+a", "type " & size, "key Tab")
-        ClickButton(fontDialog, "OK")
-        WaitFor(Function() Not OnUi(form, Function() fontDialog.Visible))
+        ClickButton(form, fontDialog, "OK")
     End Sub
 
     ' Answers a colour dialog with one of its base colours, counted from the top left.
@@ -50,8 +50,7 @@ Public Class MenuTests
         Dim colourDialog = Dialog(form)
         Dim baseColours = OnUi(colourDialog, Function() colourDialog.Controls.Cast(Of Control)().First(Function(c) c.GetType().Name = "BaseColorControl"))
         Xdotool(baseColours, "move " & column * 25 + 12 & " " & row * 23 + 26, "click 1")
-        ClickButton(colourDialog, "OK")
-        WaitFor(Function() Not OnUi(form, Function() colourDialog.Visible))
+        ClickButton(form, colourDialog, "OK")
     End Sub
 
     <Fact>
@@ -154,10 +153,7 @@ Public Class MenuTests
         free.Start()
         Dim port = CType(free.LocalEndpoint, Net.IPEndPoint).Port
         free.Stop()
-        Dim info As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "eqsl.exe") & """ " & port)
-        info.UseShellExecute = False
-        info.RedirectStandardOutput = True
-        Using eqsl = Process.Start(info), logger32 As New Logger32StandIn()
+        Using eqsl = StartStandIn("eqsl.exe", CStr(port)), logger32 As New Logger32StandIn()
             Dim form As frmMain = Nothing
             Try
                 Assert.StartsWith("serving", eqsl.StandardOutput.ReadLine())

@@ -89,6 +89,15 @@ Friend Module Program
         End If
     End Sub
 
+    ' Starts a stand-in program built beside the tests, reading its standard input and output.
+    Function StartStandIn(program As String, arguments As String) As Process
+        Dim info As New ProcessStartInfo("mono", """" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, program) & """ " & arguments)
+        info.UseShellExecute = False
+        info.RedirectStandardInput = True
+        info.RedirectStandardOutput = True
+        Return Process.Start(info)
+    End Function
+
     Sub Click(button As Button)
         Act(button, Sub() button.PerformClick())
     End Sub
