@@ -434,7 +434,7 @@ Partial Class frmMain
         Me.MaximizeBox = False
         Me.MinimumSize = New System.Drawing.Size(20, 39)
         Me.Name = "frmMain"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.TopMost = True
         Me.ContextMenuStrip1.ResumeLayout(False)
         Me.ResumeLayout(False)

@@ -389,7 +389,7 @@ Public Class frmMain
     End Sub
 
     Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         FileName = OpenFileDialog1.FileName
         TextBox1.Text = FileName
         FileTitle = Path.GetFileName(FileName)
@@ -458,6 +458,8 @@ Public Class frmMain
                 sTemp = "<USER_2:" & Str(Len(TextBox4.SelectedText)) & ">" & TextBox4.SelectedText
             ElseIf User3ToolStripMenuItem.Checked = True Then
                 sTemp = "<USER_3:" & Str(Len(TextBox4.SelectedText)) & ">" & TextBox4.SelectedText
+            Else
+                Exit Sub
             End If
 
             SendMessage(Logger32TextBoxhWnd, 12, 0, sTemp)

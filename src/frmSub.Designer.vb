@@ -130,7 +130,7 @@ Partial Class frmSub
         Me.Location = My.MySettings.Default.LocationSub
         Me.Margin = New System.Windows.Forms.Padding(4)
         Me.Name = "frmSub"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.TopMost = True
         Me.ContextMenuStrip1.ResumeLayout(False)
         Me.ResumeLayout(False)

@@ -55,8 +55,8 @@ Public Class frmSub
     End Sub
 
     Private Sub SendToLogger32()
-        ' Nothing is sent unless a target window handle has been found.
-        If Len(sndText) > 0 And Logger32TextBoxhWnd <> 0 Then
+        ' Nothing is sent unless text follows the tag and a target window handle has been found.
+        If Len(Mid(sndText, InStr(sndText, ">") + 1)) > 0 And Logger32TextBoxhWnd <> 0 Then
             SendMessage(Logger32TextBoxhWnd, 12, 0&, sndText)
         End If
         TextBox1.SelectionStart = Len(TextBox1.Text)

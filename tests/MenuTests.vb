@@ -66,6 +66,11 @@ Public Class MenuTests
             form = Program.Restart(form)
             Assert.Equal("CheckCallOpened.txt", OnUi(form, Function() form.TextBox4.Text))
             Assert.Equal(list, Module1.FileName)
+            ' A cancelled dialog keeps the file.
+            Choose(form, form.ToolStripMenuItem2)
+            ClickButton(form, Dialog(form), "Cancel")
+            Assert.Equal("CheckCallOpened.txt", OnUi(form, Function() form.Label4.Text))
+            Assert.Equal(list, Module1.FileName)
         Finally
             Program.Close(form)
         End Try

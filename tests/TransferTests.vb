@@ -18,12 +18,19 @@ Public Class TransferTests
                               form.User2ToolStripMenuItem.PerformClick()
                           End Sub)
                 Assert.False(OnUi(form, Function() form.User1ToolStripMenuItem.Checked))
-                ' frmSub, shown with the entries, is dragged off the main window first.
-                Dim subForm = OnUi(form, Function() CheckCall.My.MyProject.Forms.frmSub)
-                Xdotool(subForm.Label2, "move 10 10", "mousedown 1", "move 10 -290", "mouseup 1")
                 DragOverJohn(form.TextBox4)
                 Assert.Equal("text <USER_2: 4>John", logger32.WaitForLine("text "))
                 Assert.Equal(0, OnUi(form, Function() form.TextBox4.SelectionLength))
+                ' With no field chosen, a click on selected text sends nothing: after the stand-in's wait
+                ' for more text, the next text to arrive is Send's.
+                Act(form, Sub() form.User2ToolStripMenuItem.PerformClick())
+                DragOverJohn(form.TextBox4)
+                Threading.Thread.Sleep(1000)
+                Act(form, Sub()
+                              form.sndText.Text = "73"
+                              form.Command1.PerformClick()
+                          End Sub)
+                Assert.Equal("text 73", logger32.WaitForLine("text "))
             Finally
                 Program.Close(form)
             End Try

@@ -180,7 +180,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("0, 0")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("450, 0")>  _
         Public Property LocationSub() As Global.System.Drawing.Point
             Get
                 Return CType(Me("LocationSub"),Global.System.Drawing.Point)
