@@ -26,10 +26,8 @@ Public Class TransferTests
                 Act(form, Sub() form.User2ToolStripMenuItem.PerformClick())
                 DragOverJohn(form.TextBox4)
                 Threading.Thread.Sleep(1000)
-                Act(form, Sub()
-                              form.sndText.Text = "73"
-                              form.Command1.PerformClick()
-                          End Sub)
+                Act(form, Sub() form.sndText.Text = "73")
+                Click(form.Command1)
                 Assert.Equal("text 73", logger32.WaitForLine("text "))
             Finally
                 Program.Close(form)
