@@ -166,15 +166,10 @@ Public Class frmMain
 
     Private Sub Timer_Tick(eventSender As System.Object, eventArgs As System.EventArgs) Handles Timer.Tick
         'Do this on the Timer if we arrive here then the timer has ticked
-        Dim lpClassname As String
-        lpClassname = vbNullString
-        Dim strTemp As String
         'Connection to Logger32
         If Timer.Interval = isLogger32There Then
             'We have just checked for Logger32
-            strTemp = "Logger32"
-
-            L32hWnd = FindWindow(lpClassname, strTemp)
+            L32hWnd = FindWindow(vbNullString, "Logger32")
             ' The timer stays enabled, so the search repeats on every tick until the window
             ' appears.
             If (L32hWnd = 0) Then   'Not found so nothing to do
@@ -185,9 +180,7 @@ Public Class frmMain
             Timer.Enabled = False 'Timer no longer needed for now.
 
             'Register a message and send it to L32 ..try 1 
-            strTemp = "Logger32 1"
-
-            L32Msg = RegisterWindowMessage(strTemp)  'Get the registered form of this message
+            L32Msg = RegisterWindowMessage("Logger32 1")  'Get the registered form of this message
 
             tBuffer = "Logger32 1"
             PostMessage(L32hWnd, L32Msg, 1, GhW)        'Register with Logger32 
@@ -200,32 +193,28 @@ Public Class frmMain
         If L32Msg = RegisterWindowMessage("Logger32 1") Then
             'Try another message ..try 2
             tBuffer = "Logger32 2"
-            strTemp = "Logger32 2"
-            L32Msg = RegisterWindowMessage(strTemp)  'Get the registered form of this message
+            L32Msg = RegisterWindowMessage("Logger32 2")  'Get the registered form of this message
 
             PostMessage(L32hWnd, L32Msg, 1, GhW)        'Register with Logger32 
             Label2.Text = "Attempting with Logger32 2"
         ElseIf L32Msg = RegisterWindowMessage("Logger32 2") Then
             'Try another message ..try 3
             tBuffer = "Logger32 3"
-            strTemp = "Logger32 3"
-            L32Msg = RegisterWindowMessage(strTemp)  'Get the registered form of this message
+            L32Msg = RegisterWindowMessage("Logger32 3")  'Get the registered form of this message
 
             PostMessage(L32hWnd, L32Msg, 1, GhW)        'Register with Logger32 
             Label2.Text = "Attempting with Logger32 3"
         ElseIf L32Msg = RegisterWindowMessage("Logger32 3") Then
             'Try another message ..try 4
             tBuffer = "Logger32 4"
-            strTemp = "Logger32 4"
-            L32Msg = RegisterWindowMessage(strTemp)  'Get the registered form of this message
+            L32Msg = RegisterWindowMessage("Logger32 4")  'Get the registered form of this message
 
             PostMessage(L32hWnd, L32Msg, 1, GhW)        'Register with Logger32 
             Label2.Text = "Attempting with Logger32 4"
         ElseIf L32Msg = RegisterWindowMessage("Logger32 4") Then
             'Try another message ..try 5
             tBuffer = "Logger32 5"
-            strTemp = "Logger32 5"
-            L32Msg = RegisterWindowMessage(strTemp)  'Get the registered form of this message
+            L32Msg = RegisterWindowMessage("Logger32 5")  'Get the registered form of this message
 
             PostMessage(L32hWnd, L32Msg, 1, GhW)        'Register with Logger32 
             Label2.Text = "Attempting with Logger32 5"
