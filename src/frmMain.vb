@@ -414,13 +414,10 @@ Public Class frmMain
     End Sub
 
     Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click
-        Dim strFullFileName As String = ""
-        strFullFileName = Application.StartupPath
         Dim mySaveFileDialog As New SaveFileDialog()
         mySaveFileDialog.FileName = "AGMemberListDated.txt"
 
-        Dim DialogBoxResult As DialogResult = mySaveFileDialog.ShowDialog
-        If (DialogBoxResult = DialogResult.OK) Then
+        If mySaveFileDialog.ShowDialog = DialogResult.OK Then
             Dim myWebClient As New WebClient
             ' DownloadFile is synchronous, so the window does not respond until the file is saved.
             ' It overwrites the chosen file.
